@@ -273,7 +273,7 @@ normalFin:
                 ext = filePath.Substring(index + 1)
                 extLen = ext.Length
 
-                index2 = filePath.LastIndexOf("\") + 1
+                index2 = filePath.LastIndexOf(Path.DirectorySeparatorChar) + 1
                 ' Takes the name without folder or extension. For "C:\work\plan.dxf": length 16,
                 ' dot at 12, ext "dxf", index2 8, so 16 - 8 - 4 = 4 characters give "plan".
                 fileName = filePath.Substring(index2, fileNameLen - index2 - (1 + extLen))
@@ -307,8 +307,8 @@ normalFin:
                         writeFolder = WriteFilesFolderTextBox.Text
                         ' Adds a separator only when the folder text does not already end in one.
                         ' "D:\out" becomes "D:\out\plan.rpcd".
-                        If writeFolder.LastIndexOf("\") <> writeFolder.Length - 1 Then
-                            writeFolder = writeFolder & "\"
+                        If writeFolder.LastIndexOf(Path.DirectorySeparatorChar) <> writeFolder.Length - 1 Then
+                            writeFolder = writeFolder & Path.DirectorySeparatorChar
                         End If
                         writeFileFullPath = writeFolder & fileName & ".rpcd"
                         writeMsg = "保存:" & fileName & ".rpcd"
