@@ -1,7 +1,7 @@
-Imports System.IO
-
 ' Stand-in for the CAD host's add-in API: the host application and the drawings open in it. A
 ' drawing is the content of the file that it was read from, and is saved as that content.
+Imports System.IO
+
 Public Class Application
 
     Public ReadOnly Property Documents() As New Documents()

@@ -1,9 +1,9 @@
-Imports System.Reflection
-Imports System.Windows.Forms
-
 ' Stand-in for the CAD host program's main window (the host is not rebuilt). It loads the add-in
 ' whose assembly it is given, shows the add-in's macro commands as menu items, lists the drawings
 ' open in the host, and unloads the add-in when the window closes.
+Imports System.Reflection
+Imports System.Windows.Forms
+
 Public Class HostForm
     Inherits Form
 
