@@ -40,8 +40,7 @@ Public Class ConvertTests
                 Dim log As TextBox = Find(Of TextBox)(dialog, "LogTextBox")
                 AddHandler log.TextChanged, _
                     Sub()
-                        Dim window As ProgressBarForm = System.Windows.Forms.Application.OpenForms.OfType(Of ProgressBarForm)().Single()
-                        progress.Add(Find(Of Label)(window, "counterLabel").Text & " " & Find(Of Label)(window, "msgLabel").Text)
+                        progress.Add(Find(Of Label)(ProgressWindow(), "counterLabel").Text & " " & Find(Of Label)(ProgressWindow(), "msgLabel").Text)
                     End Sub
                 Dim expected As IEnumerable(Of String) = _
                     Directory.GetFiles(readFolder, "*.DXF").Concat(Directory.GetFiles(readFolder, "*.JWW")).SelectMany( _
@@ -127,10 +126,7 @@ Public Class ConvertTests
                 Find(Of CheckBox)(dialog, "SaveCheckBox").Checked = saving
                 Dim log As TextBox = Find(Of TextBox)(dialog, "LogTextBox")
                 Dim clickStop As EventHandler = _
-                    Sub()
-                        Dim window As ProgressBarForm = System.Windows.Forms.Application.OpenForms.OfType(Of ProgressBarForm)().Single()
-                        Find(Of Button)(window, "StopButton").PerformClick()
-                    End Sub
+                    Sub() Find(Of Button)(ProgressWindow(), "StopButton").PerformClick()
                 AddHandler log.TextChanged, clickStop
                 Dim lines As String() = Convert(dialog)
                 RemoveHandler log.TextChanged, clickStop

@@ -19,6 +19,7 @@ Public Class DialogTests
     Public Sub BrowseOpensAtTheBoxsFolderAndOkPutsTheChosenOneInIt(ByVal button As String, ByVal box As String, ByVal buttons As Integer)
         RunCommand(host, _
             Sub(dialog)
+                Dim isBrowser As Func(Of Form, Boolean) = Function(browser) browser.Modal AndAlso Not TypeOf browser Is Form1
                 Dim text As TextBox = Find(Of TextBox)(dialog, box)
                 text.Text = folder
                 WhenShown(Of Form)( _
@@ -28,13 +29,12 @@ Public Class DialogTests
                         Assert.Equal("sub", tree.SelectedNode.Text)
                         tree.SelectedNode = tree.SelectedNode.Parent
                         CType(browser.AcceptButton, Button).PerformClick()
-                    End Sub, Function(browser) browser.Modal AndAlso Not TypeOf browser Is Form1)
+                    End Sub, isBrowser)
                 Find(Of Button)(dialog, button).PerformClick()
                 Assert.Equal(Path.GetDirectoryName(folder), text.Text)
 
                 text.Text = ""
-                WhenShown(Of Form)(Sub(browser) CType(browser.AcceptButton, Button).PerformClick(), _
-                                   Function(browser) browser.Modal AndAlso Not TypeOf browser Is Form1)
+                WhenShown(Of Form)(Sub(browser) CType(browser.AcceptButton, Button).PerformClick(), isBrowser)
                 Find(Of Button)(dialog, button).PerformClick()
                 Assert.Equal(myDocuments, text.Text)
             End Sub)

@@ -27,6 +27,11 @@ Module Ui
         Return CType(form.Controls.Find(name, True).Single(), T)
     End Function
 
+    ' The progress window of the run going on.
+    Function ProgressWindow() As ProgressBarForm
+        Return System.Windows.Forms.Application.OpenForms.OfType(Of ProgressBarForm)().Single()
+    End Function
+
     ' Runs action once a form of type T that meets the condition is shown, from the message loop
     ' of the modal window on top. A failure closes that form and is thrown when the command ends.
     Sub WhenShown(Of T As Form)(ByVal action As Action(Of T), Optional ByVal condition As Func(Of T, Boolean) = Nothing)
