@@ -1,4 +1,4 @@
-' J1 to J3: the add-in's command in the host stand-in's menu, from load to unload.
+' The add-in's command in the host stand-in's menu, from load to unload.
 Public Class AddInTests
 
     <Fact>

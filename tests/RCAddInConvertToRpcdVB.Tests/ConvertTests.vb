@@ -1,4 +1,4 @@
-' J7 and J8: converting the drawings of a folder into .rpcd files, and stopping a run.
+' Converting the drawings of a folder into .rpcd files, and stopping a run.
 Public Class ConvertTests
     Implements IDisposable
 

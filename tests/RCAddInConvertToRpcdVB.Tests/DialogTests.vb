@@ -1,4 +1,4 @@
-' J4, J5, J6 and J9: the dialog's folder buttons, its save switch and its closing.
+' The dialog's folder buttons, its save switch and its closing.
 Public Class DialogTests
     Implements IDisposable
 
