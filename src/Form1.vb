@@ -241,16 +241,16 @@ normalFin:
         Dim nFiles As Integer = filePaths.Length
         ' An empty list counts as success and the next format continues.
         If nFiles > 0 Then
-            Dim Document As RootPro.RootProCAD.Document
+            Dim doc As RootPro.RootProCAD.Document
             Dim ext As String
-            Dim index As Integer
-            Dim index2 As Integer
+            Dim dotIndex As Integer
+            Dim fileNameIndex As Integer
             Dim fileName As String
             Dim filePath As String
             Dim idx As Integer
             Dim msg As String
             Dim extLen As Integer
-            Dim fileNameLen As Integer
+            Dim filePathLen As Integer
             Dim writeFileFullPath As String
             Dim fileExists As Boolean
             Dim writeMsg As String
@@ -268,15 +268,15 @@ normalFin:
 
                 filePath = filePaths(idx)
 
-                fileNameLen = filePath.Length
-                index = filePath.LastIndexOf(".")
-                ext = filePath.Substring(index + 1)
+                filePathLen = filePath.Length
+                dotIndex = filePath.LastIndexOf(".")
+                ext = filePath.Substring(dotIndex + 1)
                 extLen = ext.Length
 
-                index2 = filePath.LastIndexOf(Path.DirectorySeparatorChar) + 1
+                fileNameIndex = filePath.LastIndexOf(Path.DirectorySeparatorChar) + 1
                 ' Takes the name without folder or extension. For "C:\work\plan.dxf": length 16,
-                ' dot at 12, ext "dxf", index2 8, so 16 - 8 - 4 = 4 characters give "plan".
-                fileName = filePath.Substring(index2, fileNameLen - index2 - (1 + extLen))
+                ' dot at 12, ext "dxf", fileNameIndex 8, so 16 - 8 - 4 = 4 characters give "plan".
+                fileName = filePath.Substring(fileNameIndex, filePathLen - fileNameIndex - (1 + extLen))
 
                 ' Shows files already finished, so the first file reads "0/5" out of five.
                 progressForm.counterLabel.Text = _
@@ -292,9 +292,9 @@ normalFin:
                 ' meanwhile is seen at the next check.
                 System.Windows.Forms.Application.DoEvents()
 
-                Document = app.Documents.Open(filePath)
+                doc = app.Documents.Open(filePath)
 
-                If Not Document Is Nothing Then
+                If Not doc Is Nothing Then
 
                     If Me.SaveCheckBox.Checked Then
 
@@ -325,16 +325,16 @@ normalFin:
                         ' An existing .rpcd is left untouched unless overwrite is checked. The 保存
                         ' line was already logged either way.
                         If Not fileExists Then
-                            Document.SaveAs(writeFileFullPath)
+                            doc.SaveAs(writeFileFullPath)
                             writeFlg = True
                         ElseIf Me.OverWriteCheckBox.Checked Then
-                            Document.SaveAs(writeFileFullPath)
+                            doc.SaveAs(writeFileFullPath)
                             writeFlg = True
                         End If
                         ' Only a document that was saved here is closed. Skipped or unsaved
                         ' documents stay open in the application.
                         If writeFlg AndAlso Me.CloseCheckBox.Checked Then
-                            Document.Close()
+                            doc.Close()
                         End If
 
                     End If
