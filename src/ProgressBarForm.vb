@@ -8,18 +8,18 @@ Public Class ProgressBarForm
     Public Sub New(ByVal form1 As Form1)
 
         Me.InitializeComponent()
-        Me.partForm = form1
+        Me.convertForm = form1
 
     End Sub
 
-    Private partForm As Form1
+    Private convertForm As Form1
 
 
     Private Sub StopButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StopButton.Click
 
         ' Only sets the stop flag on Form1. The job stops after its current step, as the label
         ' shown here tells the user.
-        partForm.stopRequest = True
+        convertForm.stopRequest = True
 
         StopButton.Enabled = False
 

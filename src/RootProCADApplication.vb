@@ -64,14 +64,14 @@ Public NotInheritable Class RootProCADApplication
     Public Sub Macro()
 
 
-        Dim partForm As Form1
-        partForm = New Form1(Me.Application)
+        Dim convertForm As Form1
+        convertForm = New Form1(Me.Application)
 
         ' ShowDialog blocks until the dialog closes and does not dispose the form, so it is
         ' disposed explicitly afterwards.
-        partForm.ShowDialog()
+        convertForm.ShowDialog()
 
-        partForm.Dispose()
+        convertForm.Dispose()
 
     End Sub
 
