@@ -225,14 +225,11 @@ normalFin:
 
     Private Function SearchFile(ByVal ext As String) As String()
 
-        Dim searchPattern As String = "*."
-        searchPattern = searchPattern + ext
-        Dim fileArray() As String
+        Dim searchPattern As String = "*." + ext
         Dim dirPath As String = ReadFilesFolderTextBox.Text
         ' Searches the top folder only, not subfolders. A three-letter extension pattern also
         ' matches longer extensions that begin with it.
-        fileArray = Directory.GetFiles(dirPath, searchPattern)
-        Return fileArray
+        Return Directory.GetFiles(dirPath, searchPattern)
 
     End Function
 
